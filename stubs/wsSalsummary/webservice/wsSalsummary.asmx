@@ -1,0 +1,2 @@
+<%-- Stand-in for the HRD web service; its class is built into ../bin by wsSalsummary.vbproj. --%>
+<%@ WebService Language="VB" Class="wsSalsummary" %>
