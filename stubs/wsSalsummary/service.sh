@@ -1,7 +1,7 @@
 #!/bin/bash
 # Starts or stops the stand-in for the HRD web service: fastcgi-mono-server4 serving this folder,
 # behind nginx on http://localhost:50996. Temp and log files go to $RUN, outside the tree.
-# Usage: service.sh start|stop
+# Usage: service.sh start|stop|running
 DIR=$(cd "$(dirname "$0")" && pwd)
 RUN=${TMPDIR:-/tmp}/wsSalsummary-stand-in
 URL=http://localhost:50996/webservice/wsSalsummary.asmx
@@ -47,7 +47,9 @@ stop)
     [ -f "$RUN/fastcgi.pid" ] && kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null
     rm -f "$RUN/fastcgi.pid"
     exit 0;;
+running)
+    answers;;
 *)
-    echo "usage: $0 start|stop" >&2
+    echo "usage: $0 start|stop|running" >&2
     exit 2;;
 esac
