@@ -66,7 +66,7 @@ Public Class clsThreadRekapPasal
     Public Sub RetrieveReport()
         While True
             Try
-                Me.wsDataset.RetrieveReportRekapPasal(ds, mdate_from, mdate_to, jns_warning, musername, musername, mpassword)
+                Me.wsDataset.RetrieveReportRekapPasal(ds, mdate_from, mdate_to, jns_warning, channel_id, musername, musername, mpassword)
                 Me.m_MainWindow.ReceiveThread(ds, True, True)
                 Thread.Sleep(1000)
             Catch ex As Exception

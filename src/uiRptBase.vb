@@ -82,9 +82,10 @@ Public Class uiRptBase
         objReportViewer.RefreshReport()
 
         Panel1.SuspendLayout()
-        ' The old viewer leaves the panel before the new one is added, so only one viewer is
-        ' docked there.
+        ' The old viewer leaves the panel and is disposed before the new one is added, so only one
+        ' viewer is docked there.
         Panel1.Controls.Remove(ReportViewer1)
+        ReportViewer1.Dispose()
         ReportViewer1 = Nothing
         ReportViewer1 = objReportViewer
 

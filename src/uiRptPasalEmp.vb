@@ -116,7 +116,7 @@ Public Class uiRptPasalEmp
             objReportViewer.LocalReport.SetParameters(New ReportParameter() {param_periode})
             objReportViewer.LocalReport.SetParameters(New ReportParameter() {param_warning})
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             fLoadingIndicator.Hide()
         End Try

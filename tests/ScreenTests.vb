@@ -14,8 +14,9 @@ Public Class ScreenTests
     Private Const AllFlags As String = "CHANNEL=HR;CHANNEL_CANBE_CHANGED=True;CHANNEL_CANBE_BROWSED=True"
     Private ReadOnly m_Window As New Form
 
-    Private Function Open(ByVal parameter As String, Optional ByVal name As String = "MainControl") As uiRptPasalEmp
+    Private Function Open(ByVal parameter As String, Optional ByVal name As String = "MainControl", Optional ByVal url As String = Nothing) As uiRptPasalEmp
         Dim screen As New uiRptPasalEmp
+        If url IsNot Nothing Then screen.ServiceUrl = url
         screen.Name = name
         screen.Browser = m_Window
         screen.Parameter = parameter
@@ -62,6 +63,26 @@ Public Class ScreenTests
         Assert.Contains("channel_name: PT Contoh Human Resources", Shown(screen))
         Assert.Contains("periode: 11 Feb 2026 sampai 18 Mar 2026", Shown(screen))
         Assert.Contains("warning: Kedua", Shown(screen))
+    End Sub
+
+    <Fact()> _
+    Public Sub Load_TellsTheUserWhenTheServiceFails()
+        Dim screen As uiRptPasalEmp = Open("CHANNEL=HR", "OtherControl", "http://localhost:1/webservice/wsSalsummary.asmx")
+        ' Closes each message box as it opens: the worker's, then the screen's own on this thread.
+        Dim boxes As New List(Of Form)
+        Dim screenBoxes As Integer = 0
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Except(boxes).Where(Function(f) f IsNot m_Window AndAlso Not TypeOf f Is frmLoading).ToList()
+                                        boxes.Add(box)
+                                        If Not box.InvokeRequired Then screenBoxes += 1
+                                        box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+                                    Next
+                                End Sub
+        closer.Start()
+        Assert.Empty(LoadReport(screen, #1/1/2026#, #1/31/2026#, ""))
+        closer.Dispose()
+        Assert.Equal(1, screenBoxes)
     End Sub
 
     <Fact()> _

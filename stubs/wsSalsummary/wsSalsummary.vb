@@ -57,10 +57,10 @@ Public Class wsSalsummary
         ds = Answer(rows.Rows.Cast(Of DataRow)().Skip((currpage - 1) * page).Take(page), rows)
     End Sub
 
-    ' The warning records dated from date_from to date_to by calendar date, of one type; every type for "" or "0".
+    ' The channel's warning records dated from date_from to date_to by calendar date, of one type; every type for "" or "0".
     <WebMethod()> _
-    Public Sub RetrieveReportRekapPasal(ByRef ds As DataSet, ByVal date_from As Date, ByVal date_to As Date, ByVal jns_warning As String, ByVal username As String, ByVal username_log As String, ByVal password As String)
-        Dim records As DataTable = Table("RekapPasal")
+    Public Sub RetrieveReportRekapPasal(ByRef ds As DataSet, ByVal date_from As Date, ByVal date_to As Date, ByVal jns_warning As String, ByVal channel_id As String, ByVal username As String, ByVal username_log As String, ByVal password As String)
+        Dim records As DataTable = Fill("RekapPasal", "", channel_id)
         Dim rows As IEnumerable(Of DataRow) = records.Rows.Cast(Of DataRow)().Where( _
             Function(row) CDate(row("employee_pasaldate")).Date >= date_from.Date _
                 AndAlso CDate(row("employee_pasaldate")).Date <= date_to.Date _

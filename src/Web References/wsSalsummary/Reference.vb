@@ -39,8 +39,8 @@ Namespace wsSalsummary
         End Sub
 
         <SoapDocumentMethod("http://tempuri.org/RetrieveReportRekapPasal", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Sub RetrieveReportRekapPasal(ByRef ds As DataSet, ByVal date_from As Date, ByVal date_to As Date, ByVal jns_warning As String, ByVal username As String, ByVal username_log As String, ByVal password As String)
-            Dim results() As Object = Me.Invoke("RetrieveReportRekapPasal", New Object() {ds, date_from, date_to, jns_warning, username, username_log, password})
+        Public Sub RetrieveReportRekapPasal(ByRef ds As DataSet, ByVal date_from As Date, ByVal date_to As Date, ByVal jns_warning As String, ByVal channel_id As String, ByVal username As String, ByVal username_log As String, ByVal password As String)
+            Dim results() As Object = Me.Invoke("RetrieveReportRekapPasal", New Object() {ds, date_from, date_to, jns_warning, channel_id, username, username_log, password})
             ds = CType(results(0), DataSet)
         End Sub
     End Class
