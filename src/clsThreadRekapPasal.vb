@@ -20,7 +20,7 @@ Public Class clsThreadRekapPasal
 
     Friend proxyObject As System.Net.WebProxy
     ''' <summary>
-    ''' The department argument is stored in jns_warning, and that is what RetrieveReportRekapPasal
+    ''' The warning type is stored in jns_warning, and that is what RetrieveReportRekapPasal
     ''' receives.
     ''' </summary>
     Public Sub New(ByVal mds As DataSet, _
@@ -28,7 +28,7 @@ Public Class clsThreadRekapPasal
                    ByRef mainwindow As uiRptPasalEmp, _
                    ByVal date_from As DateTime, _
                    ByVal date_to As DateTime, _
-                   ByVal department As String, _
+                   ByVal mjns_warning As String, _
                    ByVal mchannel_id As String, _
                    ByVal mlimit As Integer, _
                    ByVal mproxy As String, _
@@ -55,7 +55,7 @@ Public Class clsThreadRekapPasal
         mpassword = password
         mdate_from = date_from
         mdate_to = date_to
-        jns_warning = department
+        jns_warning = mjns_warning
     End Sub
 
 

@@ -19,7 +19,7 @@ Partial Class uiRptPasalEmp
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.obj_department = New System.Windows.Forms.ComboBox
+        Me.obj_jns_warning = New System.Windows.Forms.ComboBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.Button1 = New System.Windows.Forms.Button
@@ -30,14 +30,14 @@ Partial Class uiRptPasalEmp
         CType(Me.tbl_MstSettingProgram, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'obj_department
+        'obj_jns_warning
         '
-        Me.obj_department.FormattingEnabled = True
-        Me.obj_department.Items.AddRange(New Object() {"Pertama", "Kedua", "Ketiga"})
-        Me.obj_department.Location = New System.Drawing.Point(407, 63)
-        Me.obj_department.Name = "obj_department"
-        Me.obj_department.Size = New System.Drawing.Size(147, 21)
-        Me.obj_department.TabIndex = 27
+        Me.obj_jns_warning.FormattingEnabled = True
+        Me.obj_jns_warning.Items.AddRange(New Object() {"Pertama", "Kedua", "Ketiga"})
+        Me.obj_jns_warning.Location = New System.Drawing.Point(407, 63)
+        Me.obj_jns_warning.Name = "obj_jns_warning"
+        Me.obj_jns_warning.Size = New System.Drawing.Size(147, 21)
+        Me.obj_jns_warning.TabIndex = 27
         '
         'Label1
         '
@@ -102,11 +102,11 @@ Partial Class uiRptPasalEmp
         Me.Controls.Add(Me.obj_date_from)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.obj_department)
+        Me.Controls.Add(Me.obj_jns_warning)
         Me.Controls.Add(Me.Label1)
         Me.Name = "uiRptPasalEmp"
         Me.Controls.SetChildIndex(Me.Label1, 0)
-        Me.Controls.SetChildIndex(Me.obj_department, 0)
+        Me.Controls.SetChildIndex(Me.obj_jns_warning, 0)
         Me.Controls.SetChildIndex(Me.Label2, 0)
         Me.Controls.SetChildIndex(Me.Button1, 0)
         Me.Controls.SetChildIndex(Me.obj_date_from, 0)
@@ -118,7 +118,7 @@ Partial Class uiRptPasalEmp
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents obj_department As System.Windows.Forms.ComboBox
+    Friend WithEvents obj_jns_warning As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -41,7 +41,7 @@ Public Class uiRptPasalEmp
                 End If
 
                 Dim _thread As System.Threading.Thread
-                Dim _clsThreadRekapSalSummary = New clsThreadRekapPasal(myDS, wsDataset.Url, Me, obj_date_from.Value, obj_date_to.Value, obj_department.Text, _CHANNEL, 0, proxy, proxyip, proxyport, UserNameweb, UserPassword)
+                Dim _clsThreadRekapSalSummary = New clsThreadRekapPasal(myDS, wsDataset.Url, Me, obj_date_from.Value, obj_date_to.Value, obj_jns_warning.Text, _CHANNEL, 0, proxy, proxyip, proxyport, UserNameweb, UserPassword)
 
                 _thread = New System.Threading.Thread(AddressOf _clsThreadRekapSalSummary.RetrieveReport)
                 _thread.IsBackground = True
@@ -102,10 +102,10 @@ Public Class uiRptPasalEmp
             Next
 
             ' A blank or "0" selection is shown with the all-types label.
-            If obj_department.Text = "" Or obj_department.Text = "0" Then
+            If obj_jns_warning.Text = "" Or obj_jns_warning.Text = "0" Then
                 employee_warning = "Semua Jenis Peringatan"
             Else
-                employee_warning = obj_department.Text
+                employee_warning = obj_jns_warning.Text
             End If
 
             param_title = New ReportParameter("ReportTitle", "Report HRD")
@@ -149,11 +149,11 @@ Public Class uiRptPasalEmp
         End If
 
         ' The designer already adds these three items, so clearing them first prevents duplicates.
-        obj_department.Items.Clear()
+        obj_jns_warning.Items.Clear()
 
-        obj_department.Items.Add("Pertama")
-        obj_department.Items.Add("Kedua")
-        obj_department.Items.Add("Ketiga")
+        obj_jns_warning.Items.Add("Pertama")
+        obj_jns_warning.Items.Add("Kedua")
+        obj_jns_warning.Items.Add("Ketiga")
     End Sub
 
     Public Function ExportToCsv(ByVal dt As DataTable) As Boolean

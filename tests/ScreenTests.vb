@@ -29,7 +29,7 @@ Public Class ScreenTests
     Private Shared Function LoadReport(ByVal screen As uiRptPasalEmp, ByVal dateFrom As Date, ByVal dateTo As Date, ByVal type As String) As List(Of clsPasal)
         screen.obj_date_from.Value = dateFrom
         screen.obj_date_to.Value = dateTo
-        screen.obj_department.Text = type
+        screen.obj_jns_warning.Text = type
         screen.tbtnLoad.PerformClick()
         Return CType(screen.ReportViewer1.LocalReport.DataSources(0).Value, ArrayList).Cast(Of clsPasal)().ToList()
     End Function
@@ -51,7 +51,7 @@ Public Class ScreenTests
         Assert.Equal(4, screen.cboSearchChannel.Items.Count)
         Assert.Equal("FIN", screen.cboSearchChannel.SelectedValue)
         Assert.True(screen.cboSearchChannel.Enabled)
-        Assert.Equal(New String() {"Pertama", "Kedua", "Ketiga"}, screen.obj_department.Items.Cast(Of String)())
+        Assert.Equal(New String() {"Pertama", "Kedua", "Ketiga"}, screen.obj_jns_warning.Items.Cast(Of String)())
     End Sub
 
     <Fact()> _
