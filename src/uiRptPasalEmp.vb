@@ -41,9 +41,9 @@ Public Class uiRptPasalEmp
                 End If
 
                 Dim _thread As System.Threading.Thread
-                Dim _clsThreadRekapSalSummary = New clsThreadRekapPasal(myDS, wsDataset.Url, Me, obj_date_from.Value, obj_date_to.Value, obj_jns_warning.Text, _CHANNEL, 0, proxy, proxyip, proxyport, UserNameweb, UserPassword)
+                Dim _clsThreadRekapPasal = New clsThreadRekapPasal(myDS, wsDataset.Url, Me, obj_date_from.Value, obj_date_to.Value, obj_jns_warning.Text, _CHANNEL, 0, proxy, proxyip, proxyport, UserNameweb, UserPassword)
 
-                _thread = New System.Threading.Thread(AddressOf _clsThreadRekapSalSummary.RetrieveReport)
+                _thread = New System.Threading.Thread(AddressOf _clsThreadRekapPasal.RetrieveReport)
                 _thread.IsBackground = True
                 _thread.Start()
 
@@ -138,7 +138,7 @@ Public Class uiRptPasalEmp
 
     End Sub
 
-    Private Sub uiRptSlipGaji_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub uiRptPasalEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         rptRdlcName = "HRDPSLRPTWS.rptRekapRptPasal.rdlc"
         DataSourceName = "HRDPSLRPTWS_Datasource_clsPasal"
         ' Set the URL here because RetrieveReport passes it to the worker thread.
