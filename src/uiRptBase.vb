@@ -41,7 +41,6 @@ Public Class uiRptBase
 
         Dim objAssembly As System.Reflection.Assembly = Me.GetType().Assembly
         Dim objpictRDLC As ReportParameter
-        Dim assname As String = objAssembly.GetName().Name.ToString()
 
 
         Dim objReportDataSource As New ReportDataSource

@@ -159,7 +159,6 @@ Public Class uiRptPasalEmp
     Public Function ExportToCsv(ByVal dt As DataTable) As Boolean
         Dim str_filename As String = ""
         Dim res As Boolean = False
-        Dim dt_data As New DataTable
         Dim SaveFileDialog1 As New SaveFileDialog
 
         ' Set Dialog Box Settings
@@ -172,19 +171,18 @@ Public Class uiRptPasalEmp
             .Title = "Save File As"
         End With
 
-        dt_data = dt
         ' If the table has no rows, no dialog is shown and nothing is written.
-        If Not dt_data Is Nothing And dt_data.Rows.Count <> 0 Then
+        If Not dt Is Nothing And dt.Rows.Count <> 0 Then
             ' Display Dialog Box
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 str_filename = SaveFileDialog1.FileName
 
                 Try
                     Me.Cursor = Cursors.WaitCursor
-                    res = ConvertToCsv(dt_data, str_filename)
+                    res = ConvertToCsv(dt, str_filename)
                     MessageBox.Show("Data Has Been Exported.")
                 Catch ex As Exception
-                    MessageBox.Show(" Failed to Export " & Chr(13) & Chr(10) & " Message : " & ex.Message, "Failed", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(" Failed to Export " & vbCrLf & " Message : " & ex.Message, "Failed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Finally
                     ' The cursor is restored whether the export succeeds or fails.
                     Me.Cursor = Cursors.Arrow
